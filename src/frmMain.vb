@@ -291,7 +291,7 @@ Public Class frmMain
             Try
                 ' Stale bytes are read off before writing, so a late reply to an earlier command
                 ' is not taken as this one's answer.
-                strReceiveData = SerialPort1.ReadExisting
+                strReceiveData = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting, "")
                 SerialPort1.Write(strOut & strEndline)
 
                 If strOut.Length > 100 Then
@@ -322,7 +322,7 @@ Public Class frmMain
                 ' Application.DoEvents below pumps messages. Without DoEvents, timeOutFlag is
                 ' never set and this loop waits forever when the module stays silent.
                 Do Until timeOutFlag
-                    strReceiveData = SerialPort1.ReadExisting
+                    strReceiveData = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting, "")
                     strAllReceiveData = strAllReceiveData & strReceiveData
 
                     ' Turning the timer off on data and back on when a read is empty restarts the
