@@ -591,6 +591,13 @@ Public Class frmMain
             Dim PR As New Process
             ' Help is opened from the Help folder beside the executable.
             PR.StartInfo.FileName = GetAppPath() & "\Help\" & InitialFileHelp
+            ' Mono's Process.Start cannot open a document: there it goes to xdg-open by name, with a
+            ' plain path.
+            Dim strHelp As String = PR.StartInfo.FileName.Replace("\", "/")
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso IO.File.Exists(strHelp) Then
+                PR.StartInfo.FileName = "xdg-open"
+                PR.StartInfo.Arguments = """" & strHelp & """"
+            End If
             PR.Start()
         Catch ex As Exception
             MessageBox.Show("Can't open Help File.", ProgramName & " - Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
