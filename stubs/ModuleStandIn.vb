@@ -9,6 +9,7 @@
 Public Module ModuleStandIn
 
     Private Const SerialComm As String = "HARDWARE\DEVICEMAP\SERIALCOMM"
+    Private ReadOnly strUsbKey As String = New RAIO20.PortConfig().UsbCfg.key1
 
     Private strID, strPort, strSerial, strStateFile As String
     Private strAo, strDo As String
@@ -90,13 +91,13 @@ Public Module ModuleStandIn
     '' the ID as Windows would
     Private Function CaseLink() As String
         Dim strStore As String = If(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "/etc/mono/registry")
-        Return Path.Combine(strStore, "LocalMachine", New RAIO20.PortConfig().UsbCfg.key1.ToLower.Replace("\", "/"), strID)
+        Return Path.Combine(strStore, "LocalMachine", strUsbKey.ToLower.Replace("\", "/"), strID)
     End Function
 
     Private Sub Plug()
         Dim key As RegistryKey
 
-        key = Registry.LocalMachine.CreateSubKey(New RAIO20.PortConfig().UsbCfg.key1 & "\" & strID & "\Device Parameters")
+        key = Registry.LocalMachine.CreateSubKey(strUsbKey & "\" & strID & "\Device Parameters")
         key.SetValue("PortName", strPort)
         key.Flush() : key.Close()
         key = Registry.LocalMachine.CreateSubKey(SerialComm)
@@ -115,7 +116,7 @@ Public Module ModuleStandIn
         key.DeleteValue(SerialCommName, False)
         key.Flush() : key.Close()
         If strID <> strID.ToLower Then File.Delete(CaseLink)
-        Registry.LocalMachine.OpenSubKey(New RAIO20.PortConfig().UsbCfg.key1, True).DeleteSubKeyTree(strID)
+        Registry.LocalMachine.OpenSubKey(strUsbKey, True).DeleteSubKeyTree(strID)
     End Sub
 
     '' Mono reads each registry key's values once a process and keeps them; this drops what it keeps,
