@@ -61,14 +61,14 @@ Public Class frmMain
     ''' <remarks>Function close form frmSelectUSB.vb <br>Example : ReadPort()</br> </remarks>
     Public Function ReadPort() As String
         Dim frmSelect As frmSelectUSB
-        Dim key As Microsoft.Win32.RegistryKey
+        Dim key As Microsoft.Win32.RegistryKey = Nothing
         Dim colUsbIdConnect As New Collection
         Dim colUsbComAvailable As New Collection
         Dim strUsbconnect As String
         Dim strComAvailable As String
         Dim strResult As String
         Dim strValue As String
-        Dim key2 As Microsoft.Win32.RegistryKey
+        Dim key2 As Microsoft.Win32.RegistryKey = Nothing
         Dim key3 As Microsoft.Win32.RegistryKey
         Dim strID As String
         Dim strComActive As String
@@ -98,9 +98,9 @@ Public Class frmMain
             ' An ID is added once for each SERIALCOMM entry whose port matches, so one device can
             ' appear more than once.
             For Each strID In colUsbIdConnect
-                key3 = key.OpenSubKey(strID)
-                key3 = key3.OpenSubKey("Device Parameters")
+                key3 = key.OpenSubKey(strID & "\Device Parameters")
                 strComActive = key3.GetValue("PortName").ToString
+                key3.Close()
 
                 For Each strComAvailable2 In colUsbComAvailable
                     If strComActive = key2.GetValue(strComAvailable2).ToString Then
@@ -113,9 +113,9 @@ Public Class frmMain
                 strResult = "Module can't available"
             ElseIf frmSelect.colUsbAvailable.Count = 1 Then
                 ' Collection indexes start at 1.
-                key3 = key.OpenSubKey(CStr(frmSelect.colUsbAvailable.Item(1)))
-                key3 = key3.OpenSubKey("Device Parameters")
+                key3 = key.OpenSubKey(CStr(frmSelect.colUsbAvailable.Item(1)) & "\Device Parameters")
                 strComActive = key3.GetValue("PortName").ToString
+                key3.Close()
                 strResult = strComActive
             Else
                 If frmSelect.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -129,6 +129,9 @@ Public Class frmMain
         Catch ex As Exception
             ShowTssl("Error can't scan CommPort : " & ex.Message)
             Return "Can't Open Port"
+        Finally
+            If key IsNot Nothing Then key.Close()
+            If key2 IsNot Nothing Then key2.Close()
         End Try
     End Function
 
@@ -295,7 +298,7 @@ Public Class frmMain
                 SerialPort1.Write(strOut & strEndline)
 
                 If strOut.Length > 100 Then
-                    strReceiveData = strOut.Substring(1, 100)
+                    strReceiveData = strOut.Substring(0, 100)
                 Else
                     strReceiveData = strOut
                 End If
@@ -431,8 +434,12 @@ Public Class frmMain
             ShowTssl("Error! Func ReadModuleToolStripMenuItem_Click : " & ex.Message)
         Finally
             ' RefreshControl runs even after a failed read, so a value read before the failure is
-            ' shown.
-            RefreshControl()
+            ' shown. A value it can't show is reported, and the panel and cursor still come back.
+            Try
+                RefreshControl()
+            Catch ex As Exception
+                ShowTssl("Error! Func ReadModuleToolStripMenuItem_Click : " & ex.Message)
+            End Try
             PnlBase.Enabled = True
             Me.Cursor = Cursors.Default
         End Try

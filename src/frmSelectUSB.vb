@@ -20,9 +20,9 @@ Public Class frmSelectUSB
         If lstUsb.SelectedIndex = -1 Then Exit Sub
 
         '' Port of the selected module, read as frmMain.ReadPort reads it
-        key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(New PortConfig().UsbCfg.key1)
-        key = key.OpenSubKey(CStr(lstUsb.SelectedItem)).OpenSubKey("Device Parameters")
+        key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(New PortConfig().UsbCfg.key1 & "\" & CStr(lstUsb.SelectedItem) & "\Device Parameters")
         portName = key.GetValue("PortName").ToString
+        key.Close()
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 

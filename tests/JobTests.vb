@@ -88,6 +88,12 @@ Public Class JobTests
         Assert.Equal("Successfully. Load Config Module.", frm.ToolStripStatusLabel3.Text)
         AssertShows(77, 1)
 
+        '' A value outside the controls' ranges is an error, and the panel and cursor come back
+        Assert.Equal("OK", frm.SendCommand("WREGHOLDAO=150"))
+        frm.tsbRead.PerformClick()
+        Assert.StartsWith("Error!", frm.ToolStripStatusLabel3.Text)
+        Assert.True(frm.PnlBase.Enabled And frm.Cursor Is Cursors.Default)
+
         frm.tsbCon.PerformClick()
         Assert.Equal("Connect", frm.tsbCon.Text)
         Assert.False(frm.SerialPort1.IsOpen Or frm.tsbRead.Enabled Or frm.tsbWrite.Enabled)
