@@ -35,7 +35,7 @@ Partial Class frmMain
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
         Me.tsbCon = New System.Windows.Forms.ToolStripButton
         Me.Label47 = New System.Windows.Forms.Label
-        Me.ToolStripStatusLabel2 = New System.Windows.Forms.StatusStrip
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip
         Me.ToolStripStatusLabel3 = New System.Windows.Forms.ToolStripStatusLabel
         Me.msp1 = New System.Windows.Forms.MenuStrip
         Me.tsmiFile = New System.Windows.Forms.ToolStripMenuItem
@@ -50,7 +50,7 @@ Partial Class frmMain
         Me.PnlBase.SuspendLayout()
         CType(Me.nudAo1Burn, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tspTool.SuspendLayout()
-        Me.ToolStripStatusLabel2.SuspendLayout()
+        Me.StatusStrip1.SuspendLayout()
         Me.msp1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -73,7 +73,7 @@ Partial Class frmMain
         Me.PnlBase.Controls.Add(Me.nudAo1Burn)
         Me.PnlBase.Controls.Add(Me.tspTool)
         Me.PnlBase.Controls.Add(Me.Label47)
-        Me.PnlBase.Controls.Add(Me.ToolStripStatusLabel2)
+        Me.PnlBase.Controls.Add(Me.StatusStrip1)
         Me.PnlBase.Controls.Add(Me.msp1)
         Me.PnlBase.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PnlBase.Location = New System.Drawing.Point(0, 0)
@@ -169,15 +169,15 @@ Partial Class frmMain
         Me.Label47.TabIndex = 253
         Me.Label47.Text = "Ao Burnout"
         '
-        'ToolStripStatusLabel2
+        'StatusStrip1
         '
-        Me.ToolStripStatusLabel2.AutoSize = False
-        Me.ToolStripStatusLabel2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel3})
-        Me.ToolStripStatusLabel2.Location = New System.Drawing.Point(0, 128)
-        Me.ToolStripStatusLabel2.Name = "ToolStripStatusLabel2"
-        Me.ToolStripStatusLabel2.Size = New System.Drawing.Size(252, 22)
-        Me.ToolStripStatusLabel2.TabIndex = 68
-        Me.ToolStripStatusLabel2.Text = "StatusStrip1"
+        Me.StatusStrip1.AutoSize = False
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel3})
+        Me.StatusStrip1.Location = New System.Drawing.Point(0, 128)
+        Me.StatusStrip1.Name = "StatusStrip1"
+        Me.StatusStrip1.Size = New System.Drawing.Size(252, 22)
+        Me.StatusStrip1.TabIndex = 68
+        Me.StatusStrip1.Text = "StatusStrip1"
         '
         'ToolStripStatusLabel3
         '
@@ -274,8 +274,8 @@ Partial Class frmMain
         CType(Me.nudAo1Burn, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tspTool.ResumeLayout(False)
         Me.tspTool.PerformLayout()
-        Me.ToolStripStatusLabel2.ResumeLayout(False)
-        Me.ToolStripStatusLabel2.PerformLayout()
+        Me.StatusStrip1.ResumeLayout(False)
+        Me.StatusStrip1.PerformLayout()
         Me.msp1.ResumeLayout(False)
         Me.msp1.PerformLayout()
         Me.ResumeLayout(False)
@@ -290,7 +290,7 @@ Partial Class frmMain
     Friend WithEvents tsbRead As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Label46 As System.Windows.Forms.Label
-    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.StatusStrip
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents msp1 As System.Windows.Forms.MenuStrip
     Friend WithEvents tsmiFile As System.Windows.Forms.ToolStripMenuItem
